@@ -27,5 +27,32 @@ Namespace BackupStatisticsReport
         <System.ServiceModel.OperationContractAttribute(Action:="http://www.services.example/BackupStatisticsReportWebService/LogDiskSpace", ReplyAction:="*")>  _
         Function LogDiskSpace(ByVal request As ValroNor.BackupStatisticsReport.LogDiskSpaceRequest) As ValroNor.BackupStatisticsReport.LogDiskSpaceResponse
     End Interface
+
+    <MessageContract(WrapperName:="WriteIntoDB")>
+    Public Class WriteIntoDBRequest
+        <MessageBodyMember> Public computer As String, files As Integer, bytes As Long
+    End Class
+
+    <MessageContract>
+    Public Class WriteIntoDBResponse
+    End Class
+
+    <MessageContract(WrapperName:="LogProgrammVersion")>
+    Public Class LogProgrammVersionRequest
+        <MessageBodyMember> Public computer, version As String
+    End Class
+
+    <MessageContract>
+    Public Class LogProgrammVersionResponse
+    End Class
+
+    <MessageContract(WrapperName:="LogDiskSpace")>
+    Public Class LogDiskSpaceRequest
+        <MessageBodyMember> Public computer, drive As String, freeBytes As Long
+    End Class
+
+    <MessageContract>
+    Public Class LogDiskSpaceResponse
+    End Class
     
 End Namespace

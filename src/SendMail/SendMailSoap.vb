@@ -17,5 +17,14 @@ Namespace SendMail
         <System.ServiceModel.OperationContractAttribute(Action:="http://www.services.example/MailSendWebservice/sendMail", ReplyAction:="*")>  _
         Function sendMail(ByVal request As ValroNor.SendMail.sendMailRequest) As ValroNor.SendMail.sendMailResponse
     End Interface
+
+    <MessageContract(WrapperName:="sendMail")>
+    Public Class sendMailRequest
+        <MessageBodyMember> Public recipient, subject, body As String
+    End Class
+
+    <MessageContract>
+    Public Class sendMailResponse
+    End Class
     
 End Namespace
