@@ -15,11 +15,10 @@ Public Class Server
         Return Message.CreateMessage(request.Version, Nothing, reply.CreateReader())
     End Function
 
-    Public Shared Function Start() As ServiceHost
+    Public Shared Sub Start()
         Dim host As New ServiceHost(GetType(Server), New Uri("http://localhost:8731/"))
         host.AddServiceEndpoint(GetType(Server), New BasicHttpBinding(), "BackupStatisticsReport")
         host.AddServiceEndpoint(GetType(Server), New BasicHttpBinding(), "SendMail")
         host.Open()
-        Return host
-    End Function
+    End Sub
 End Class
